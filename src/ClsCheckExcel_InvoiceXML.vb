@@ -165,7 +165,7 @@ Public Class ClsCheckExcel_InvoiceXML
                     ' must match the tab name character for character.
                     If ArSheetShitei_SheetName.Contains(strSheetName) Then
                       'Sheet1行目からデータセット--------------------------------------------------------
-                      intRecordCount = SetSheet_InvoiceCheck(xlSheet, targetMessageLabel)
+                      intRecordCount += SetSheet_InvoiceCheck(xlSheet, targetMessageLabel)
                     End If
                     System.Threading.Thread.Sleep(300)
                   Finally
@@ -423,6 +423,7 @@ Public Class ClsCheckExcel_InvoiceXML
             System.Threading.Thread.Sleep(100)
           End Try
         End With
+        intRecordCount += 1
 
       Next
 
