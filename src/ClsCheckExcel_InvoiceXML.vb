@@ -176,7 +176,7 @@ Public Class ClsCheckExcel_InvoiceXML
 
                   ' Checked after each sheet is released, so a cancel stops before the next sheet
                   ' is opened.
-                  If blCancelFlag Then
+                  If blCancelFlag OrElse ModMain.InvoiceXML.blCancelFlag Then
                     Exit For
                   End If
                 Next

@@ -229,6 +229,7 @@ Public Class ClsInvoiceXML
             _intInvoiceDataCount = 0
 
             For Each strFileName As String In ArReadFiles
+                If _blCancelFlag Then Exit For
                 lngRcdCount_Sub = Read_InvoiceData_Sub(LblShoriMessage1, strFileName)
                 If lngRcdCount_Sub >= 0 Then
                     lngRcdCount += lngRcdCount_Sub
@@ -307,6 +308,7 @@ Public Class ClsInvoiceXML
                     ' Only the first table read from the file is used.
                     If dataset_XmlSchema.Tables(0).Rows.Count > 0 Then
                         For i = 0 To dataset_XmlSchema.Tables(0).Rows.Count - 1
+                            If _blCancelFlag Then Exit For
                             intPrefecture = Convert.ToInt32(GetMyVal(dataset_XmlSchema.Tables(0).Rows(i)("addressPrefectureCode")))
                             ' With an empty ArShoriKenList, no row is kept.
                             If _ArShoriKenList.Contains(intPrefecture) = True Then

@@ -68,4 +68,21 @@ Public Class ExcelCheckTests
             Assert.Equal({"0", "", "", "", ""}, Row(book.Worksheet("対象2"), 4))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub Cancel_ConfirmedAtTheFirstNamedSheetsEndStopsBeforeTheNextSheet()
+        WriteWorkbook("対象1", "対象2")
+        ' The label's end message of a sheet stands in for the confirmed click, which reaches
+        ' FrmMain through that message's DoEvents.
+        Dim label As New Label()
+        AddHandler label.TextChanged, Sub() If label.Text.StartsWith("シート処理終了") Then ModMain.InvoiceXML.blCancelFlag = True
+
+        Check(label, New List(Of String) From {"対象1", "対象2"})
+
+        Using book As New XLWorkbook(_workbook)
+            Assert.False(book.Worksheet("対象1").Cell("F1").IsEmpty())
+            Assert.True(book.Worksheet("対象2").Cell("F1").IsEmpty())
+        End Using
+    End Sub
 End Class
+

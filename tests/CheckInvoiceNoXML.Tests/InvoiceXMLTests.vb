@@ -1,4 +1,5 @@
-' Jobs 3 and 4: the database build and the search of one number (ClsInvoiceXML).
+' Jobs 3 and 4: the database build and the search of one number (ClsInvoiceXML), and job 7's
+' cancel of a build.
 Public Class InvoiceXMLTests
     Private ReadOnly _home As String = UseTempFolders()
 
@@ -44,5 +45,32 @@ Public Class InvoiceXMLTests
         ' A restart: a new instance reads the saved files on its first search.
         Assert.Equal(1, Search(New ClsInvoiceXML(), "T1000000000001", found))
         Assert.Equal("東京商事株式会社", found.str会社名)
+    End Sub
+
+    <Fact>
+    Public Sub Cancel_ABuildWithTheFlagSetKeepsNoRows_AndStillSaves()
+        ModMain.InvoiceXML = New ClsInvoiceXML
+        With ModMain.InvoiceXML
+            .strReadPath_インボイス登録番号_XML = WriteDownloadFolder(_home)
+            .ArShoriKenList = New List(Of Integer) From {13}
+            .blCancelFlag = True
+            Assert.Equal(0, .ActMakeInvoiceDataBase(New Label()))
+            Assert.Equal(0, .intInvoiceDataCount)
+        End With
+        Assert.True(File.Exists(Path.Combine(_home, "CyrotiaSystem", "InvoiceData", "InvoiceData_XMLData.xml")))
+    End Sub
+
+    <Fact>
+    Public Sub Cancel_DuringAFileStopsBeforeItsNextRow_AndBeforeTheNextFile()
+        ' The label's first progress message of a file stands in for the confirmed click.
+        Dim label As New Label()
+        AddHandler label.TextChanged, Sub() If label.Text.StartsWith("データの判定中") Then ModMain.InvoiceXML.blCancelFlag = True
+
+        Assert.Equal(1, BuildDatabase(WriteDownloadFolder(_home), New List(Of Integer) From {13, 27}, label))
+
+        Dim found As New ClsInvoiceXML.tpInvoiceData
+        Assert.Equal(1, Search(ModMain.InvoiceXML, "T1000000000001", found)) ' h_all_, row 1
+        Assert.Equal(0, Search(ModMain.InvoiceXML, "T2700000000001", found)) ' h_all_, row 2
+        Assert.Equal(0, Search(New ClsInvoiceXML(), "T1000000000002", found)) ' j_all_, from the saved files
     End Sub
 End Class
