@@ -1,4 +1,5 @@
-' Job 1, the start (FrmMain's Load), and job 8, the count of the dialog that releases Excel.
+' Job 1, the start (FrmMain's Load), job 11, its keys, and job 8, the count of the dialog that
+' releases Excel.
 Public Class FormTests
     Private ReadOnly _home As String = UseTempFolders()
 
@@ -36,6 +37,32 @@ Public Class FormTests
             Assert.Equal("二月", form.TxtSheetShitei_SheetName_1.Text)
             Assert.Equal("", form.TxtSheetShitei_SheetName_2.Text)
             Assert.True(form.BtnCheckExcel.Enabled)
+            form.Close()
+        End Using
+    End Sub
+
+    ''' <summary>FrmMain as it is, with a way to press a key on it.</summary>
+    Private Class KeyedForm
+        Inherits FrmMain
+
+        Public Sub Press(keyData As Keys)
+            OnKeyDown(New KeyEventArgs(keyData))
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub Keys_EscMovesTo閉じる_EnterToTheNextControl_ShiftEnterBack()
+        ModMain.SetteiInfo = New ClsSetteiInfo
+        Using form As New KeyedForm
+            form.Show()
+            form.TxtReadPath_インボイス登録番号_XML.Select()
+
+            form.Press(Keys.Escape)
+            Assert.Same(form.BtnClose, form.ActiveControl)
+            form.Press(Keys.Enter)
+            Assert.NotSame(form.BtnClose, form.ActiveControl)
+            form.Press(Keys.Enter Or Keys.Shift)
+            Assert.Same(form.BtnClose, form.ActiveControl)
             form.Close()
         End Using
     End Sub
