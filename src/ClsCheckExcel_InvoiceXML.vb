@@ -106,7 +106,7 @@ Public Class ClsCheckExcel_InvoiceXML
       ' Both file checks return 0 before Excel is started, so no COM objects exist yet.
       If String.IsNullOrEmpty(_strReadFile_CheckExcel_InvoiceNo) Then
         strMsg = "読込ファイル名が空白です。"
-        targetMessageLabel.Text = strMsg
+        If targetMessageLabel IsNot Nothing Then targetMessageLabel.Text = strMsg
         Application.DoEvents()
         MessageBox.Show(strMsg, "FileName Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Return 0
@@ -114,7 +114,7 @@ Public Class ClsCheckExcel_InvoiceXML
       If System.IO.File.Exists(_strReadFile_CheckExcel_InvoiceNo) = False Then
         strMsg = "読込ファイルが見つかりません。"
         strMsg &= vbCrLf & "  File = [" & System.IO.Path.GetFileName(_strReadFile_CheckExcel_InvoiceNo) & "]"
-        targetMessageLabel.Text = strMsg
+        If targetMessageLabel IsNot Nothing Then targetMessageLabel.Text = strMsg
         Application.DoEvents()
         MessageBox.Show(strMsg, "FileName Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Return 0
@@ -176,7 +176,7 @@ Public Class ClsCheckExcel_InvoiceXML
 
                   ' Checked after each sheet is released, so a cancel stops before the next sheet
                   ' is opened.
-                  If blCancelFlag OrElse ModMain.InvoiceXML.blCancelFlag Then
+                  If blCancelFlag Then
                     Exit For
                   End If
                 Next
@@ -228,7 +228,8 @@ Public Class ClsCheckExcel_InvoiceXML
 
       Finally
         ' Only the reference is released. The Excel instance keeps running with the workbook
-        ' visible.
+        ' visible; one that an error left hidden is quit.
+        If xlApplication IsNot Nothing AndAlso xlApplication.Visible = False Then xlApplication.Quit()
         MRComObject(xlApplication, False, NameOf(xlApplication))
       End Try
 
@@ -300,7 +301,8 @@ Public Class ClsCheckExcel_InvoiceXML
 
         'Invoice列(読込対象)にセットされたデータの読込
         strCellPosS = _strColumnInfo_InvoiceNo & "1"
-        strCellPosE = _strColumnInfo_InvoiceNo & intDataLastRowPos.ToString("0")
+        ' At least two rows, so that Value is always an array; an empty row 2 is skipped below.
+        strCellPosE = _strColumnInfo_InvoiceNo & Math.Max(intDataLastRowPos, 2).ToString("0")
 
         xl_Range = xlSheet.Range(strCellPosS, strCellPosE)
         ' A multi-cell Value comes back as a 1-based (row, column) array, so datWork(1, 1) is
@@ -337,7 +339,12 @@ Public Class ClsCheckExcel_InvoiceXML
         datWork(0, 4) = "'住所"
 
         '書込列位置(終端列)
-        intColPos_Excel = Asc(_strColumnInfo_Result_1) - 64 + 4
+        ' Every letter counts, so "AA" is column 27 and the end column is AE.
+        intColPos_Excel = 0
+        For Each chrColumn As Char In _strColumnInfo_Result_1
+          intColPos_Excel = intColPos_Excel * 26 + Asc(chrColumn) - 64
+        Next
+        intColPos_Excel += 4
         '適格請求番号の列(先頭列)
         strColumnName_S = _strColumnInfo_Result_1
         strColumnName_E = GetExcelColumnName(intColPos_Excel)
@@ -375,7 +382,7 @@ Public Class ClsCheckExcel_InvoiceXML
         intRowPos_Excel = intWork + 1
         strInvoiceNoWrite = arInvoiceColumnName(intWork)
         If String.IsNullOrEmpty(strInvoiceNoWrite) Then Continue For
-        If strInvoiceNoWrite.StartsWith("T") = False Then Continue For
+        If StrConv(strInvoiceNoWrite, VbStrConv.Narrow).ToUpper.StartsWith("T") = False Then Continue For
 
         ' Narrow upper case matches the key format used for the lookup. The second "T" check runs
         ' on the converted text.

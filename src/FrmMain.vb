@@ -788,7 +788,8 @@ Public Class FrmMain
         Dim lngResult As Long
         Dim strLimtimeKankaku_min As Integer
         Dim strLimtimeKankaku_sec As Decimal
-        Dim ClsCheckExcelInvoiceXML As New ClsCheckExcel_InvoiceXML
+        ' Static, so the click that confirms a cancel reaches the checker that is running.
+        Static ClsCheckExcelInvoiceXML As New ClsCheckExcel_InvoiceXML
 
         '以下は「８ 設定情報の保存」に保存する項目
         Dim strReadFile_CheckExcel_InvoiceNo As String
@@ -869,7 +870,7 @@ Public Class FrmMain
             Else
                 If MessageBox.Show("処理を中止しますか？", "中止の確認", MessageBoxButtons.OKCancel, _
                     MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.OK Then
-                    InvoiceXML.blCancelFlag = True
+                    ClsCheckExcelInvoiceXML.blCancelFlag = True
                 End If
             End If
         Catch ex As Exception

@@ -41,6 +41,11 @@ Public Class Application
             If value Then Workbooks.SaveAll()
         End Set
     End Property
+
+    ''' <summary>Ends this Excel: its open workbooks are closed unsaved.</summary>
+    Public Sub Quit()
+        Workbooks.CloseAll()
+    End Sub
 End Class
 
 Public Class Workbooks
@@ -56,6 +61,13 @@ Public Class Workbooks
         For Each book As XLWorkbook In _books
             book.Save()
         Next
+    End Sub
+
+    Friend Sub CloseAll()
+        For Each book As XLWorkbook In _books
+            book.Dispose()
+        Next
+        _books.Clear()
     End Sub
 End Class
 
