@@ -321,7 +321,7 @@ Public Class FrmMain
                     ' Converts elapsed milliseconds to seconds, then splits them into minutes and
                     ' seconds. For example, 125,400 ms gives 125.4 s, shown as "2分05.400秒".
                     Dim Ticket As Decimal = (sngShoriTime_End - sngShoriTime_Start) / 1000
-                    strLimtimeKankaku_min = Ticket \ 60 'パフォーマンスを上げる
+                    strLimtimeKankaku_min = Fix(Ticket) \ 60 'パフォーマンスを上げる
                     strLimtimeKankaku_sec = Ticket Mod 60
 
                     LblShoriTime_Search.Text = "検索時間：" & strLimtimeKankaku_min.ToString("#,##0") & "分" & strLimtimeKankaku_sec.ToString("00.000") & "秒"
@@ -429,7 +429,7 @@ Public Class FrmMain
                     '処理終了ここから
                     sngShoriTime_End = Environment.TickCount
                     Dim Ticket As Decimal = (sngShoriTime_End - sngShoriTime_Start) / 1000
-                    strLimtimeKankaku_min = Ticket \ 60 'パフォーマンスを上げる
+                    strLimtimeKankaku_min = Fix(Ticket) \ 60 'パフォーマンスを上げる
                     strLimtimeKankaku_sec = Ticket Mod 60
                     '処理終了ここまで
                     LblShoriTime_Search.Text = "処理時間：" & strLimtimeKankaku_min.ToString("#,##0") & "分" & strLimtimeKankaku_sec.ToString("00.000") & "秒"
@@ -846,7 +846,7 @@ Public Class FrmMain
                     '処理終了ここから
                     sngShoriTime_End = Environment.TickCount
                     Dim Ticket As Decimal = (sngShoriTime_End - sngShoriTime_Start) / 1000
-                    strLimtimeKankaku_min = Ticket \ 60 'パフォーマンスを上げる
+                    strLimtimeKankaku_min = Fix(Ticket) \ 60 'パフォーマンスを上げる
                     strLimtimeKankaku_sec = Ticket Mod 60
                     '処理終了ここまで
 
