@@ -113,7 +113,8 @@ Public Class ClsInvoiceXML
         Dim ArRow(-1) As DataRow
 
         Try
-            If _blReadComplateFlag = False Then
+            ' Not while a build or load is running: that would clear and reload the dataset under it.
+            If _blReadComplateFlag = False AndAlso _blReadNowFlag = False Then
                 Read_InvoiceData(LblShoriMessage1)
             End If
             ' This is true only while another load or build is running, since Read_InvoiceData
@@ -245,7 +246,8 @@ Public Class ClsInvoiceXML
                 Application.DoEvents()
             End If
 
-            Save_InvoiceData(LblShoriMessage1)
+            ' A failed save is a failed build, though the rows stay in memory for searches.
+            If Save_InvoiceData(LblShoriMessage1) = 0 Then lngRcdCount = -1
 
             _intInvoiceDataCount = _dataset_InvoiceData.Tables(strTableName_Announcement).Rows.Count
 
