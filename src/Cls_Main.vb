@@ -17,11 +17,6 @@ Public Class Cls_Main
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Startupエラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
-        Finally
-            If flag Then
-                mutex.ReleaseMutex()
-            End If
-            mutex.Close()
         End Try
 
         Try
@@ -60,6 +55,12 @@ Public Class Cls_Main
             Application.Run(New Check_InvoiceNo_XML.FrmMain())
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Startupエラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            ' Held until the window closes, so a second start meets it.
+            If flag Then
+                mutex.ReleaseMutex()
+            End If
+            mutex.Close()
         End Try
     End Sub
 End Class
