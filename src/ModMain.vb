@@ -58,7 +58,7 @@ Module ModMain
             Dim intPoint = strWork.LastIndexOf(".")
             If intPoint > 0 Then
                 Dim intZero = strWork.LastIndexOf("0")
-                While intPoint < intZero
+                While intPoint < intZero AndAlso intZero = strWork.Length - 1
                     strWork = strWork.Substring(0, strWork.Length - 1)
                     intZero = strWork.LastIndexOf("0")
                 End While
