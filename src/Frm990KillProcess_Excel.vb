@@ -34,8 +34,9 @@ Public Class Frm990KillProcess_Excel
             Me.KeyPreview = False
             Me.Icon = FrmMain.Icon
 
-            ' Fills the count and sets the kill button state when the form opens.
-            btnGetProcessCount.PerformClick()
+            ' Fills the count and sets the kill button state when the form opens. Called directly:
+            ' PerformClick does nothing while the form is not yet shown.
+            btnGetProcessCount_Click(btnGetProcessCount, EventArgs.Empty)
             Exit Sub
 
         Catch ex As Exception
@@ -53,10 +54,14 @@ Public Class Frm990KillProcess_Excel
         Try
             Dim processCount As Integer = 0
             For Each proc As Process In Process.GetProcesses()
-                ' Compares case-insensitively against the process name without its extension.
-                If String.Compare(proc.ProcessName, strExcelProcessName, True) = 0 Then
-                    processCount += 1
-                End If
+                ' Compares case-insensitively against the process name without its extension. A
+                ' process that has ended since the list was taken has no name to read: it is passed over.
+                Try
+                    If String.Compare(proc.ProcessName, strExcelProcessName, True) = 0 Then
+                        processCount += 1
+                    End If
+                Catch ex As InvalidOperationException
+                End Try
             Next
             '起動数
             With Me.txtProcessCount
@@ -112,18 +117,24 @@ Public Class Frm990KillProcess_Excel
 
                 intTickCount = Environment.TickCount
                 ' Retries for at most about 5000 ms. With the 500 ms pause that is roughly ten
-                ' passes, and it ends early once a pass finds no match.
-                While Environment.TickCount - intTickCount < 5000
+                ' passes, and it ends early once a pass finds no match or a cancel is confirmed.
+                While Environment.TickCount - intTickCount < 5000 AndAlso Me.blCancelFlag = False
                     Dim blLoopFlag As Boolean = False
 
                     For Each proces As Process In Process.GetProcesses
                         p = proces
-                        If String.Compare(p.ProcessName, strExcelProcessName, True) = 0 Then
-                            blLoopFlag = True
-                            ' Kill does not wait for the process to exit, so the same process can
-                            ' show up again in the next pass.
-                            p.Kill()
-                        End If
+                        ' One that has already ended, or may not be ended, is passed over so the
+                        ' others are still ended.
+                        Try
+                            If String.Compare(p.ProcessName, strExcelProcessName, True) = 0 Then
+                                blLoopFlag = True
+                                ' Kill does not wait for the process to exit, so the same process can
+                                ' show up again in the next pass.
+                                p.Kill()
+                            End If
+                        Catch ex As InvalidOperationException
+                        Catch ex As System.ComponentModel.Win32Exception
+                        End Try
                     Next
                     If blLoopFlag = False Then
                         Exit While

@@ -647,9 +647,13 @@ Module ModMain
         Dim intProcessCnt As Integer = 0
         Dim ps As System.Diagnostics.Process() = System.Diagnostics.Process.GetProcesses()
         For Each p As System.Diagnostics.Process In ps
-            If System.String.Compare(p.ProcessName, strProcessName, True) = 0 Then
-                intProcessCnt += 1
-            End If
+            ' A process that has ended since the list was taken has no name to read: it is passed over.
+            Try
+                If System.String.Compare(p.ProcessName, strProcessName, True) = 0 Then
+                    intProcessCnt += 1
+                End If
+            Catch ex As InvalidOperationException
+            End Try
         Next
         Return intProcessCnt
     End Function
