@@ -52,17 +52,8 @@ Public Class Frm990KillProcess_Excel
 
     Private Sub btnGetProcessCount_Click(sender As Object, e As EventArgs) Handles btnGetProcessCount.Click
         Try
-            Dim processCount As Integer = 0
-            For Each proc As Process In Process.GetProcesses()
-                ' Compares case-insensitively against the process name without its extension. A
-                ' process that has ended since the list was taken has no name to read: it is passed over.
-                Try
-                    If String.Compare(proc.ProcessName, strExcelProcessName, True) = 0 Then
-                        processCount += 1
-                    End If
-                Catch ex As InvalidOperationException
-                End Try
-            Next
+            ' Compares case-insensitively against the process name without its extension.
+            Dim processCount As Integer = GetProcessRunedNow(strExcelProcessName)
             '起動数
             With Me.txtProcessCount
                 ' For example, 1234 is shown as "1,234".
