@@ -352,13 +352,10 @@ Public Class FrmMain
     ''' </summary>
     Private Sub LinkLabel_Kokuzei_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel_Kokuzei.LinkClicked
         Try
-#Disable Warning BC42016
             Dim PSI As New ProcessStartInfo
-#Enable Warning BC42016
 
             With PSI
 
-#Disable Warning BC42016
                 .UseShellExecute = True
                 .FileName = """https://www.invoice-kohyo.nta.go.jp/download/index.html"""
                 .Verb = "Open"
@@ -367,17 +364,9 @@ Public Class FrmMain
 
                 'Errorを判定せずにキャッチ
                 Try
-                    Dim PC As New Process
-                    PC = Process.Start(PSI)
-
-
+                    Process.Start(PSI)
                 Catch ex As Win32Exception
-
-#Disable Warning BC42016
-                    Dim pr As Win32Exception = ex
-#Enable Warning BC42016
                 End Try
-#Enable Warning BC42016
             End With
 
         Catch ex As Exception
@@ -748,13 +737,10 @@ Public Class FrmMain
     ''' </summary>
     Private Sub LinkLabel_MyHomePage_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel_MyHomePage.LinkClicked
         Try
-#Disable Warning BC42016
             Dim PSI As New ProcessStartInfo
-#Enable Warning BC42016
 
             With PSI
 
-#Disable Warning BC42016
                 .UseShellExecute = True
                 .FileName = """http://www.cyrotia-system.example/"""
                 .Verb = "Open"
@@ -763,17 +749,9 @@ Public Class FrmMain
 
                 'Errorを判定せずにキャッチ
                 Try
-                    Dim PC As New Process
-                    PC = Process.Start(PSI)
-
-
+                    Process.Start(PSI)
                 Catch ex As Win32Exception
-
-#Disable Warning BC42016
-                    Dim pr As Win32Exception = ex
-#Enable Warning BC42016
                 End Try
-#Enable Warning BC42016
             End With
 
         Catch ex As Exception
