@@ -427,8 +427,7 @@ Public Class FrmMain
                     ' Settings are saved only after ActMakeInvoiceDataBase returns. If it throws,
                     ' control passes through Finally to the outer Catch, and the path and
                     ' prefecture list are not saved.
-                    Dim stcSetteiInfo As ClsSetteiInfo = SetteiInfo
-                    With stcSetteiInfo
+                    With SetteiInfo
                         .strReadPath_インボイス登録番号_XML = TxtReadPath_インボイス登録番号_XML.Text
                         .ArShoriKenList = ArShoriKenList
                         .SaveSetteiInfo_Local()
@@ -829,10 +828,9 @@ Public Class FrmMain
                     '処理終了ここまで
 
 
-                    Dim stcSetteiInfo As ClsSetteiInfo = SetteiInfo
                     ' As with the database build, settings are saved only when
                     ' ActCheckExcel_Invoice returns without throwing.
-                    With stcSetteiInfo
+                    With SetteiInfo
                         .strReadFile_CheckExcel_InvoiceNo = strReadFile_CheckExcel_InvoiceNo
                         .strColumnInfo_InvoiceNo = strColumnInfo_InvoiceNo
                         .strColumnInfo_Result_1 = strColumnInfo_Result_1
