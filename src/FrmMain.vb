@@ -277,11 +277,11 @@ Public Class FrmMain
     End Sub
 
     Private Sub BtnSearch_InvoiceNo_Click(sender As Object, e As EventArgs) Handles BtnSearch_InvoiceNo.Click
-        Dim sngShoriTime_Start As Integer
-        Dim sngShoriTime_End As Integer
+        Dim intShoriTime_Start As Integer
+        Dim intShoriTime_End As Integer
         Dim lngResult As Long
-        Dim strLimtimeKankaku_min As Integer
-        Dim strLimtimeKankaku_sec As Decimal
+        Dim intLimtimeKankaku_min As Integer
+        Dim decLimtimeKankaku_sec As Decimal
         Dim tpResult As New ClsInvoiceXML.tpInvoiceData
         Try
             ' The caption also records whether work is running. While work is in progress the
@@ -290,7 +290,7 @@ Public Class FrmMain
             If BtnSearch_InvoiceNo.Text <> strCaption_Search_InvoiceNo_Cancel Then
                 Try
                     '処理開始ここから
-                    sngShoriTime_Start = Environment.TickCount
+                    intShoriTime_Start = Environment.TickCount
                     Me.Cursor = Cursors.WaitCursor
                     BtnSearch_InvoiceNo.Text = strCaption_Search_InvoiceNo_Cancel
 
@@ -317,14 +317,14 @@ Public Class FrmMain
                     End With
                     '処理開始ここまで
                     '処理終了ここから
-                    sngShoriTime_End = Environment.TickCount
+                    intShoriTime_End = Environment.TickCount
                     ' Converts elapsed milliseconds to seconds, then splits them into minutes and
                     ' seconds. For example, 125,400 ms gives 125.4 s, shown as "2分05.400秒".
-                    Dim Ticket As Decimal = (sngShoriTime_End - sngShoriTime_Start) / 1000
-                    strLimtimeKankaku_min = Fix(Ticket) \ 60 'パフォーマンスを上げる
-                    strLimtimeKankaku_sec = Ticket Mod 60
+                    Dim decShoriTime_Sec As Decimal = (intShoriTime_End - intShoriTime_Start) / 1000
+                    intLimtimeKankaku_min = Fix(decShoriTime_Sec) \ 60 'パフォーマンスを上げる
+                    decLimtimeKankaku_sec = decShoriTime_Sec Mod 60
 
-                    LblShoriTime_Search.Text = "検索時間：" & strLimtimeKankaku_min.ToString("#,##0") & "分" & strLimtimeKankaku_sec.ToString("00.000") & "秒"
+                    LblShoriTime_Search.Text = "検索時間：" & intLimtimeKankaku_min.ToString("#,##0") & "分" & decLimtimeKankaku_sec.ToString("00.000") & "秒"
                     '処理終了ここまで
                 Finally
                     ' Runs on success, cancel and error alike. The button always gets its start
@@ -376,11 +376,11 @@ Public Class FrmMain
     End Sub
 
     Private Sub BtnMakeDataBase_Click(sender As Object, e As EventArgs) Handles BtnMakeDataBase.Click
-        Dim sngShoriTime_Start As Integer
-        Dim sngShoriTime_End As Integer
-        Dim lngResult As Integer
-        Dim strLimtimeKankaku_min As Integer
-        Dim strLimtimeKankaku_sec As Decimal
+        Dim intShoriTime_Start As Integer
+        Dim intShoriTime_End As Integer
+        Dim lngResult As Long
+        Dim intLimtimeKankaku_min As Integer
+        Dim decLimtimeKankaku_sec As Decimal
         Dim ArShoriKenList As New List(Of Integer)
         Try
             If BtnMakeDataBase.Text <> strCaption_MakeDataBase_Cancel Then
@@ -398,7 +398,7 @@ Public Class FrmMain
 
                 Try
                     '処理開始ここから
-                    sngShoriTime_Start = Environment.TickCount
+                    intShoriTime_Start = Environment.TickCount
                     Me.Cursor = Cursors.WaitCursor
                     BtnMakeDataBase.Text = strCaption_MakeDataBase_Cancel
 
@@ -416,12 +416,12 @@ Public Class FrmMain
                     End With
                     '処理開始ここまで
                     '処理終了ここから
-                    sngShoriTime_End = Environment.TickCount
-                    Dim Ticket As Decimal = (sngShoriTime_End - sngShoriTime_Start) / 1000
-                    strLimtimeKankaku_min = Fix(Ticket) \ 60 'パフォーマンスを上げる
-                    strLimtimeKankaku_sec = Ticket Mod 60
+                    intShoriTime_End = Environment.TickCount
+                    Dim decShoriTime_Sec As Decimal = (intShoriTime_End - intShoriTime_Start) / 1000
+                    intLimtimeKankaku_min = Fix(decShoriTime_Sec) \ 60 'パフォーマンスを上げる
+                    decLimtimeKankaku_sec = decShoriTime_Sec Mod 60
                     '処理終了ここまで
-                    LblShoriTime_Search.Text = "処理時間：" & strLimtimeKankaku_min.ToString("#,##0") & "分" & strLimtimeKankaku_sec.ToString("00.000") & "秒"
+                    LblShoriTime_Search.Text = "処理時間：" & intLimtimeKankaku_min.ToString("#,##0") & "分" & decLimtimeKankaku_sec.ToString("00.000") & "秒"
 
 
                     ' Settings are saved only after ActMakeInvoiceDataBase returns. If it throws,
@@ -760,11 +760,11 @@ Public Class FrmMain
 
 
     Private Sub BtnCheckExcel_Click(sender As Object, e As EventArgs) Handles BtnCheckExcel.Click
-        Dim sngShoriTime_Start As Integer
-        Dim sngShoriTime_End As Integer
+        Dim intShoriTime_Start As Integer
+        Dim intShoriTime_End As Integer
         Dim lngResult As Long
-        Dim strLimtimeKankaku_min As Integer
-        Dim strLimtimeKankaku_sec As Decimal
+        Dim intLimtimeKankaku_min As Integer
+        Dim decLimtimeKankaku_sec As Decimal
         ' Static, so the click that confirms a cancel reaches the checker that is running.
         Static ClsCheckExcelInvoiceXML As New ClsCheckExcel_InvoiceXML
 
@@ -803,7 +803,7 @@ Public Class FrmMain
 
                 Try
                     '処理開始ここから
-                    sngShoriTime_Start = Environment.TickCount
+                    intShoriTime_Start = Environment.TickCount
                     Me.Cursor = Cursors.WaitCursor
                     BtnCheckExcel.Text = strCaption_CheckExcel_Cancel
 
@@ -821,10 +821,10 @@ Public Class FrmMain
                     End With
                     '処理開始ここまで
                     '処理終了ここから
-                    sngShoriTime_End = Environment.TickCount
-                    Dim Ticket As Decimal = (sngShoriTime_End - sngShoriTime_Start) / 1000
-                    strLimtimeKankaku_min = Fix(Ticket) \ 60 'パフォーマンスを上げる
-                    strLimtimeKankaku_sec = Ticket Mod 60
+                    intShoriTime_End = Environment.TickCount
+                    Dim decShoriTime_Sec As Decimal = (intShoriTime_End - intShoriTime_Start) / 1000
+                    intLimtimeKankaku_min = Fix(decShoriTime_Sec) \ 60 'パフォーマンスを上げる
+                    decLimtimeKankaku_sec = decShoriTime_Sec Mod 60
                     '処理終了ここまで
 
 
