@@ -253,22 +253,22 @@ Public Class FrmMain
     ''' by one slot per letter.
     ''' </summary>
     Private Sub SetCombobox_ColumnText(ByRef targetComboBox As ComboBox)
-        Dim strArrayJigyoCode() As String = Nothing
+        Dim strArrayColumnName() As String = Nothing
         Dim intStartNum As Integer = 0
 
         Try
             '列名を設定する
-            ReDim strArrayJigyoCode(intStartNum)
+            ReDim strArrayColumnName(intStartNum)
             For intRoopNum As Integer = Asc("A") To Asc("Z")
-                ReDim Preserve strArrayJigyoCode(intStartNum)
-                strArrayJigyoCode(intStartNum) = Chr(intRoopNum)
+                ReDim Preserve strArrayColumnName(intStartNum)
+                strArrayColumnName(intStartNum) = Chr(intRoopNum)
                 intStartNum += 1
             Next
 
             'コンボボックスに設定
             With targetComboBox
                 .Items.Clear()
-                .Items.AddRange(strArrayJigyoCode)
+                .Items.AddRange(strArrayColumnName)
             End With
 
         Catch ex As Exception
