@@ -107,7 +107,6 @@ Public Class ClsInvoiceXML
     ''' </summary>
     Public Function ActSearch(ByRef LblShoriMessage1 As Label, ByRef InvoiceData As tpInvoiceData, ByVal strSearch_InvoiceNo As String) As Integer
         Dim intHitCount As Integer = 0
-        Dim strワーク1 As String
         Dim i As Integer
         Dim strSelect As String
         Dim ArRow(-1) As DataRow
@@ -139,10 +138,9 @@ Public Class ClsInvoiceXML
                 strSelect = "([registratedNumber] = '" & Replace(strSearch_InvoiceNo, "'", "''") & "')"
                 ArRow = _dataset_InvoiceData.Tables(i).Select(strSelect)
                 If ArRow.Length > 0 Then
-                    strワーク1 = CStr(GetMyVal(ArRow(0)("process")))
                     ' Any "process" value of 3 or more gives a status of 1, and anything lower
                     ' gives 0. For example, 3 becomes 1 and 2 becomes 0.
-                    InvoiceData.int適格請求書_事業者区分 = CInt(IIf(CDbl(strワーク1) >= 3, 1, 0))
+                    InvoiceData.int適格請求書_事業者区分 = If(GetMyVal(ArRow(0)("process")) >= 3, 1, 0)
                     InvoiceData.str適格請求書_登録番号 = CStr(ArRow(0)("registratedNumber"))
                     InvoiceData.str適格請求書_登録日 = CStr(ArRow(0)("registrationDate"))
                     InvoiceData.str適格請求書_失効日 = CStr(ArRow(0)("expireDate"))
