@@ -173,7 +173,7 @@ Public Class ClsInvoiceXML
     Public Function ActMakeInvoiceDataBase(ByRef LblShoriMessage1 As Label) As Long
         Dim lngRcdCount As Long = 0
         Dim lngRcdCount_Sub As Long
-        Dim ArReadFiles_k_all() As String
+        Dim ArXmlFiles() As String
         Dim ArReadFiles As New List(Of String)
 
         Try
@@ -191,12 +191,12 @@ Public Class ClsInvoiceXML
 
             ' Only the top folder is scanned. The path comes from strReadPath_インボイス登録番号_XML and
             ' must be set before this call.
-            ArReadFiles_k_all = Directory.GetFiles(_strReadPath_インボイス登録番号_XML, "*.xml", SearchOption.TopDirectoryOnly)
+            ArXmlFiles = Directory.GetFiles(_strReadPath_インボイス登録番号_XML, "*.xml", SearchOption.TopDirectoryOnly)
 
-            If ArReadFiles_k_all IsNot Nothing Then
+            If ArXmlFiles IsNot Nothing Then
                 ' Sorting by full path makes the files load in name order on every run.
-                Array.Sort(ArReadFiles_k_all)
-                For Each strFileName As String In ArReadFiles_k_all
+                Array.Sort(ArXmlFiles)
+                For Each strFileName As String In ArXmlFiles
                     Dim strWork2 As String = System.IO.Path.GetFileName(strFileName)
                     Try
                         ' Only files starting with h_all_, j_all_ or k_all_ are loaded. Other XML
