@@ -273,7 +273,7 @@ Public Class ClsInvoiceXML
         Dim strField As String
         Dim ArFieldsName As New List(Of String)
         Dim i As Integer
-        Dim lngkenshu As Integer = 0
+        Dim intHitCount As Integer = 0
         Dim intPrefecture As Integer
 
         Try
@@ -322,7 +322,7 @@ Public Class ClsInvoiceXML
                                     End Select
                                 Next
                                 _dataset_InvoiceData.Tables(strTableName_Announcement).Rows.Add(nRow)
-                                lngkenshu += 1
+                                intHitCount += 1
 
                             End If
 
@@ -330,7 +330,7 @@ Public Class ClsInvoiceXML
                             ' For example, i = 100 shows "101/…".
                             If i Mod 100 = 0 Then
                                 If LblShoriMessage1 IsNot Nothing Then
-                                    LblShoriMessage1.Text = "データの判定中  （" & strWork2 & "）" & (i + 1).ToString("#,##0") & "/" & dataset_XmlSchema.Tables(0).Rows.Count.ToString("#,##0") & "  HIT:" & lngkenshu.ToString("#,##0")
+                                    LblShoriMessage1.Text = "データの判定中  （" & strWork2 & "）" & (i + 1).ToString("#,##0") & "/" & dataset_XmlSchema.Tables(0).Rows.Count.ToString("#,##0") & "  HIT:" & intHitCount.ToString("#,##0")
                                     Application.DoEvents()
                                 End If
                             End If
@@ -341,7 +341,7 @@ Public Class ClsInvoiceXML
                     End If
                 End Using
             End If
-            lngRcdCount = lngkenshu
+            lngRcdCount = intHitCount
         Catch ex As Exception
             lngRcdCount = -1
             MessageBox.Show(ex.Message, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
