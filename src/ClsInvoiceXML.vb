@@ -4,8 +4,6 @@ Option Explicit On
 Imports System.IO
 Imports System.IO.Path
 Imports System.Data
-Imports System.Data.DataRow
-Imports Microsoft.VisualBasic.DateAndTime
 Imports Microsoft.VisualBasic.Strings
 
 Public Class ClsInvoiceXML
