@@ -92,17 +92,11 @@ Public Class ClsCheckExcel_InvoiceXML
   ''' <param name="targetMessageLabel"></param>
   ''' <returns></returns>
   Public Function ActCheckExcel_Invoice(ByRef targetMessageLabel As Label) As Integer
-    Dim strFuncName As String = "ClsCheckExcel_InvoiceXML.ActCheckExcel_Invoice"
-    Dim intMsgCnt As Integer
     Dim intRecordCount As Integer = 0
     Dim intRecordGoukei As Integer = 0
     Dim strMsg As String
-    Dim excelVer As Single
 
     Try
-      '初期処理
-      intMsgCnt = 0
-
       ' Both file checks return 0 before Excel is started, so no COM objects exist yet.
       If String.IsNullOrEmpty(_strReadFile_CheckExcel_InvoiceNo) Then
         strMsg = "読込ファイル名が空白です。"
@@ -134,7 +128,6 @@ Public Class ClsCheckExcel_InvoiceXML
       Try
         '★重要★　Excel立上時、必ず、Type（型）をしっかり定義するべし！
         xlApplication = New Excel.Application
-        excelVer = CSng(xlApplication.Version.ToString)
         '*************************************************************************************************
 
 
@@ -160,7 +153,7 @@ Public Class ClsCheckExcel_InvoiceXML
                 For index As Integer = 1 To intSheetCnt
                   Dim xlSheet As Excel.Worksheet = CType(xlSheets(index), Excel.Worksheet)
                   Try
-                    Dim strSheetName As String = xlSheet.Name.ToString
+                    Dim strSheetName As String = xlSheet.Name
                     ' List.Contains compares names exactly and case-sensitively, so a listed name
                     ' must match the tab name character for character.
                     If ArSheetShitei_SheetName.Contains(strSheetName) Then
@@ -184,9 +177,6 @@ Public Class ClsCheckExcel_InvoiceXML
               Else
                 Dim xlSheet As Excel.Worksheet = CType(xlSheets(1), Excel.Worksheet)
                 Try
-                  Dim strSheetName As String = xlSheet.Name.ToString
-
-
                   'Sheet1行目からデータセット--------------------------------------------------------
                   intRecordCount = SetSheet_InvoiceCheck(xlSheet, targetMessageLabel)
                 Finally
@@ -254,7 +244,6 @@ Public Class ClsCheckExcel_InvoiceXML
   ''' <param name="targetMessageLabel"></param>
   ''' <returns></returns>
   Private Function SetSheet_InvoiceCheck(ByRef xlSheet As Microsoft.Office.Interop.Excel.Worksheet, ByRef targetMessageLabel As Label) As Integer
-    Dim strFuncName As String = "ClsCheckExcel_InvoiceXML.SetSheet_InvoiceCheck"
     Dim intDataLastRowPos As Integer
     Dim intRecordCount As Integer = 0
     Dim intRowPos As Integer
@@ -281,7 +270,7 @@ Public Class ClsCheckExcel_InvoiceXML
       intRecordCount = 0
 
       'シート名
-      strSheetName = xlSheet.Name.ToString
+      strSheetName = xlSheet.Name
 
       'メッセージ表示
       If targetMessageLabel IsNot Nothing Then

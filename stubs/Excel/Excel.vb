@@ -22,7 +22,6 @@ End Enum
 Public Class Application
     Private _visible As Boolean
 
-    Public ReadOnly Property Version As String = "16.0"
     Public ReadOnly Property Workbooks As New Workbooks()
     Public Property DisplayAlerts As Boolean = True
     Public Property EnableEvents As Boolean = True
