@@ -103,7 +103,6 @@ Public Class Frm990KillProcess_Excel
                 ' Repaints the new caption and lets clicks through while this handler runs.
                 Application.DoEvents()
 
-                Dim p As Process
                 Dim intTickCount As Integer
 
                 intTickCount = Environment.TickCount
@@ -112,8 +111,7 @@ Public Class Frm990KillProcess_Excel
                 While Environment.TickCount - intTickCount < 5000 AndAlso Me.blCancelFlag = False
                     Dim blLoopFlag As Boolean = False
 
-                    For Each proces As Process In Process.GetProcesses
-                        p = proces
+                    For Each p As Process In Process.GetProcesses
                         ' One that has already ended, or may not be ended, is passed over so the
                         ' others are still ended.
                         Try
