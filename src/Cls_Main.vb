@@ -4,14 +4,14 @@ Public Class Cls_Main
     Public Shared Sub Main()
         Dim myProcessName As String = My.Application.Info.AssemblyName
         Dim mutex As New System.Threading.Mutex(False, myProcessName)
-        Dim flag As Boolean = False
+        Dim blMutexOwnedFlag As Boolean = False
         Try
             Try
-                flag = mutex.WaitOne(0, False)
+                blMutexOwnedFlag = mutex.WaitOne(0, False)
             Catch ex As System.Threading.AbandonedMutexException
-                flag = True
+                blMutexOwnedFlag = True
             End Try
-            If Not flag Then
+            If Not blMutexOwnedFlag Then
                 MessageBox.Show("多重起動はできません。")
                 Return
             End If
@@ -57,7 +57,7 @@ Public Class Cls_Main
             MessageBox.Show(ex.Message, "Startupエラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' Held until the window closes, so a second start meets it.
-            If flag Then
+            If blMutexOwnedFlag Then
                 mutex.ReleaseMutex()
             End If
             mutex.Close()
