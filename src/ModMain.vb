@@ -35,7 +35,7 @@ Module ModMain
             strWork = CType(objValue, Decimal).ToString(strFormat)
         ElseIf TypeOf objValue Is Double OrElse TypeOf objValue Is Single Then
             strWork = CType(objValue, Double).ToString(strFormat)
-        ElseIf TypeOf objValue Is Int32 OrElse TypeOf objValue Is Int64 OrElse TypeOf objValue Is Integer OrElse TypeOf objValue Is Long Then
+        ElseIf TypeOf objValue Is Integer OrElse TypeOf objValue Is Long Then
             strWork = CType(objValue, Long).ToString(strFormat)
         ElseIf IsNumeric(objValue.ToString) Then
             strWork = CType(objValue, Double).ToString(strFormat)
@@ -86,7 +86,7 @@ Module ModMain
             strWork = CType(objValue, Decimal).ToString(strFormat)
         ElseIf TypeOf objValue Is Double OrElse TypeOf objValue Is Single Then
             strWork = CType(objValue, Double).ToString(strFormat)
-        ElseIf TypeOf objValue Is Int32 OrElse TypeOf objValue Is Int64 OrElse TypeOf objValue Is Integer OrElse TypeOf objValue Is Long Then
+        ElseIf TypeOf objValue Is Integer OrElse TypeOf objValue Is Long Then
             strWork = CType(objValue, Long).ToString(strFormat)
         ElseIf IsNumeric(objValue.ToString) Then
             strWork = Decimal.Parse(objValue.ToString).ToString(strFormat)
@@ -246,7 +246,6 @@ Module ModMain
         ByVal objItemText As Object, Optional ByVal strKugiri As String = ":"
     ) As Integer
         Dim intWork As Integer = 0
-        intWork = 0
         If Not IsNullOrEmptyOrDBNull(objItemText) Then
             Dim intIndex As Integer = objItemText.ToString.IndexOf(strKugiri)
             If intIndex > 0 Then
@@ -312,7 +311,7 @@ Module ModMain
 
         If IsDBNull(objValue) Then Return blWorkFlag
 
-        If TypeOf objValue Is Decimal OrElse TypeOf objValue Is Int32 OrElse TypeOf objValue Is Int64 OrElse TypeOf objValue Is Integer OrElse TypeOf objValue Is Long OrElse TypeOf objValue Is Decimal OrElse TypeOf objValue Is Decimal OrElse TypeOf objValue Is Single OrElse TypeOf objValue Is Double Then
+        If TypeOf objValue Is Decimal OrElse TypeOf objValue Is Integer OrElse TypeOf objValue Is Long OrElse TypeOf objValue Is Single OrElse TypeOf objValue Is Double Then
             blWorkFlag = False
         ElseIf TypeOf objValue Is DateTime Then
             If objValue <> Nothing Then
