@@ -186,11 +186,9 @@ Public Class ClsSetteiInfo
                                     Dim ar As String() = strVal.Split(","c)
                                     Me._ArShoriKenList.Clear()
                                     If ar IsNot Nothing Then
-                                        Dim int_shoriken As Integer = 0
                                         For Each s As String In ar
                                             If Not String.IsNullOrEmpty(s) Then
-                                                int_shoriken = Integer.Parse(s)
-                                                Me._ArShoriKenList.Add(int_shoriken)
+                                                Me._ArShoriKenList.Add(Integer.Parse(s))
                                             End If
                                         Next
                                     End If
