@@ -1,5 +1,5 @@
-' Job 6, the Excel check (ClsCheckExcel_InvoiceXML through the Excel stand-in), and job 7's cancel
-' between named sheets.
+' The Excel check (ClsCheckExcel_InvoiceXML through the Excel stand-in), and its cancel between
+' named sheets.
 Public Class ExcelCheckTests
     Private ReadOnly _home As String = UseTempFolders()
     Private ReadOnly _workbook As String = Path.Combine(_home, "check.xlsx")

@@ -1,5 +1,4 @@
-' Job 1, the start (FrmMain's Load), job 11, its keys, and job 8, the count of the dialog that
-' releases Excel.
+' The start (FrmMain's Load), its keys, and the count of the dialog that releases Excel.
 Public Class FormTests
     Private ReadOnly _home As String = UseTempFolders()
 

@@ -1,5 +1,4 @@
-' Jobs 3 and 4: the database build and the search of one number (ClsInvoiceXML), and job 7's
-' cancel of a build.
+' The database build and the search of one number (ClsInvoiceXML), and the cancel of a build.
 Public Class InvoiceXMLTests
     Private ReadOnly _home As String = UseTempFolders()
 

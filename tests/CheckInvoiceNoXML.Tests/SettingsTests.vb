@@ -1,4 +1,4 @@
-' The saved settings (ClsSetteiInfo) and the 21-day trial rule of job 9. No licence is registered.
+' The saved settings (ClsSetteiInfo) and the 21-day trial rule. No licence is registered.
 Public Class SettingsTests
     Public Sub New()
         UseTempFolders()
