@@ -161,9 +161,9 @@ Module ModMain
             objNumString = objNumString.Replace("""", "") 'ダブルクォテーション
             If objNumString.ToString.Length = 0 Then Return 0
             'パーセントがあったら
-            Dim sysIndex As Integer = objNumString.IndexOf("%")
-            If sysIndex >= 0 Then
-                objNumString = objNumString.Substring(0, sysIndex)
+            Dim intPercentIndex As Integer = objNumString.IndexOf("%")
+            If intPercentIndex >= 0 Then
+                objNumString = objNumString.Substring(0, intPercentIndex)
                 If IsNumeric(objNumString) Then
                     Return CDec(CDbl(objNumString) / 100)
                 Else
